@@ -49,9 +49,6 @@ Public Class udp_listener_class
     End Sub
 
     Private Sub udp_bgw_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-        ' This one instance is parsed into and reported for every packet, so each parse overwrites
-        ' the fields of the object handlers received earlier.
-        Dim rxNote As New NotesRx
         Dim remoteEndPoint As New System.Net.IPEndPoint(Net.IPAddress.Any, _localport)
         Dim udpListener As New Net.Sockets.UdpClient(_localport)
         ' A receive timeout throws and is swallowed by the Catch, so CancellationPending is
@@ -62,6 +59,8 @@ Public Class udp_listener_class
             Try
                 Dim receivedResults As Byte() = udpListener.Receive(remoteEndPoint)
                 If receivedResults.Length > 0 Then
+                    ' Each packet gets its own NotesRx, since the report reaches the handlers later.
+                    Dim rxNote As New NotesRx
                     Dim res As NotesRx.ParseResult = rxNote.ParsePacket(receivedResults, remoteEndPoint.Address)
                     If res = NotesRx.ParseResult.Success Then
                         ' The percentage is unused; the note travels in UserState.
