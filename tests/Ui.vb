@@ -9,6 +9,10 @@ Public Module Ui
         Dim ready As New Threading.ManualResetEvent(False)
         Dim form As Form1 = Nothing
         Dim thread As New Threading.Thread(Sub()
+                                               ' Under Mono, Reset restores only the settings read so far, so all are read first.
+                                               For Each setting As Configuration.SettingsProperty In dNotesClient.My.Settings.Properties
+                                                   Dim value As Object = dNotesClient.My.Settings(setting.Name)
+                                               Next
                                                dNotesClient.My.Settings.Reset()
                                                form = dNotesClient.My.MyProject.Forms.Form1
                                                AddHandler form.Shown, Sub() ready.Set()
@@ -59,13 +63,16 @@ Public Module Ui
                    End Function)
     End Function
 
-    Public Function Has(bmp As Bitmap, color As Color, area As Rectangle) As Boolean
+    Public Function Count(bmp As Bitmap, color As Color, area As Rectangle) As Integer
         For x As Integer = area.Left To area.Right - 1
             For y As Integer = area.Top To area.Bottom - 1
-                If bmp.GetPixel(x, y).ToArgb() = color.ToArgb() Then Return True
+                If bmp.GetPixel(x, y).ToArgb() = color.ToArgb() Then Count += 1
             Next
         Next
-        Return False
+    End Function
+
+    Public Function Has(bmp As Bitmap, color As Color, area As Rectangle) As Boolean
+        Return Count(bmp, color, area) > 0
     End Function
 
     ''' <summary>
