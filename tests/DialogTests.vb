@@ -91,9 +91,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub A_message_replaces_the_note_until_its_dialog_is_closed()
-        Run(Sub() Main.channel_lbl(1).PerformClick())
-        Send(1, NotesRx.State.Connected_Show, "the note under the message")
-        WaitFor(Function() Main.CurrentText = "the note under the message")
+        ShowNote(1, "the note under the message")
         Dim noteArea As New Rectangle(0, 100, Main.d_form.Width, 300)
         Dim withNote As Integer = Count(Shot(), Color.White, noteArea)
         Dim dialog As dlg_Send_Message = OpenDialog(Of dlg_Send_Message)(Main.btn_Message)

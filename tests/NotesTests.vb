@@ -4,9 +4,7 @@ Public Class NotesTests
 
     <Fact>
     Public Sub A_note_for_the_selected_channel_shows_on_the_display_and_others_do_not()
-        Run(Sub() Main.channel_lbl(1).PerformClick())
-        Send(1, NotesRx.State.Connected_Show, "first note")
-        WaitFor(Function() Main.CurrentText = "first note")
+        ShowNote(1, "first note")
         Send(2, NotesRx.State.Connected_Show, "other channel")
         SendBytes(New Byte() {1, 2, 3})
         WaitFor(Function() Main.NoteArray(2).Text = "other channel")
@@ -86,9 +84,7 @@ Public Class NotesTests
 
     <Fact>
     Public Sub Test_patterns_replace_the_notes_until_notes_are_picked_again()
-        Run(Sub() Main.channel_lbl(1).PerformClick())
-        Send(1, NotesRx.State.Connected_Show, "pattern note")
-        WaitFor(Function() Main.CurrentText = "pattern note")
+        ShowNote(1, "pattern note")
         Dim pick = Sub(pattern As String) Run(Sub() Main.flp_patterns.Controls.Cast(Of RadioButton).First(Function(rb) rb.Text = pattern).PerformClick())
         Dim noteArea As New Rectangle(0, 100, 1000, 200)
         pick("Grid")

@@ -46,6 +46,15 @@ Public Module Ui
         SendBytes(note.CreatePacket(), from)
     End Sub
 
+    ''' <summary>
+    ''' Picks the channel in Form1 and sends it a note, and returns once Form1 shows it.
+    ''' </summary>
+    Public Sub ShowNote(channel As Short, text As String)
+        Run(Sub() Main.channel_lbl(channel).PerformClick())
+        Send(channel, NotesRx.State.Connected_Show, text)
+        WaitFor(Function() Main.CurrentText = text)
+    End Sub
+
     Public Sub SendBytes(packet As Byte(), Optional from As String = "127.0.0.1")
         Using client As New Net.Sockets.UdpClient(New Net.IPEndPoint(Net.IPAddress.Parse(from), 0))
             client.Send(packet, packet.Length, "127.0.0.1", Form1.NotesPort)
