@@ -154,22 +154,22 @@ Public Class Form1
         CD.TryNewDuration(TimeSpan.FromMinutes(nud_cd_minutes.Value))
     End Sub
 
-    Private Sub btn_Message_Click(sender As Object, e As EventArgs) Handles btn_Message.Click
-        Using dlg As New dlg_Send_Message
+    Private Sub ShowDialogOverMe(dlg As Form)
+        Using dlg
             dlg.ShowDialog(Me)
         End Using
+    End Sub
+
+    Private Sub btn_Message_Click(sender As Object, e As EventArgs) Handles btn_Message.Click
+        ShowDialogOverMe(New dlg_Send_Message)
     End Sub
 
     Private Sub btn_Options_Click(sender As Object, e As EventArgs) Handles btn_Options.Click
-        Using dlg As New dlg_options
-            dlg.ShowDialog(Me)
-        End Using
+        ShowDialogOverMe(New dlg_options)
     End Sub
 
     Private Sub btn_Network_Click(sender As Object, e As EventArgs) Handles btn_Network.Click
-        Using dlg As New dlgNetwork
-            dlg.ShowDialog(Me)
-        End Using
+        ShowDialogOverMe(New dlgNetwork)
     End Sub
 
     Private Sub btn_Diagnostics_Click(sender As Object, e As EventArgs) Handles btn_Diagnostics.Click
