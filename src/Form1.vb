@@ -60,11 +60,6 @@ Public Class Form1
         state_justloaded = False
     End Sub
 
-    Private Sub Form1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        ' The application framework's save on exit does nothing under Mono.
-        My.Settings.Save()
-    End Sub
-
     ''' <summary>
     ''' Puts the display over the screen named by d_last_used_display, or the primary screen when
     ''' none matches, and sizes d_bgimage to it.
@@ -120,6 +115,8 @@ Public Class Form1
         If Not sender.Checked Then Return
         CurrentChannel = sender.Tag
         My.Settings.channel = CurrentChannel
+        ' Saved at once, as the application framework's save on exit does nothing under Mono.
+        My.Settings.Save()
         ShowChannelNote()
     End Sub
 

@@ -35,7 +35,7 @@ Public Class NotesTests
         WaitFor(Function() Main.NoteArray(4).Text = "four" And Main.NoteArray(5).Text = "five")
         Run(Sub() Main.channel_lbl(4).PerformClick())
         Assert.Equal("four", Run(Function() Main.CurrentText))
-        Assert.Equal(4, dNotesClient.My.Settings.channel)
+        Assert.Equal(4, New dNotesClient.My.MySettings().channel)
         For i As Integer = 1 To 8
             Assert.Equal(dNotesClient.My.Settings.ch_btn_lbl(i), Run(Function() Main.channel_lbl(i).Text))
         Next
