@@ -74,8 +74,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The listener parses every packet into the same NotesRx, so its fields are copied into the
-    ''' channel's own note. A sender other than the channel's last one counts as a clash.
+    ''' Copies the note into the channel's own NotesRx, which keeps the clash count and the
+    ''' previous sender. A sender other than the channel's last one counts as a clash.
     ''' </summary>
     Private Sub udp_NewNote_Rx(sender As Object, e As NotesEventArgs) Handles udp.NewNote_Rx
         Dim rx As NotesRx = e.rxNote
