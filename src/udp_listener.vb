@@ -35,16 +35,27 @@ Public Class udp_listener_class
     ''' <summary>
     ''' Only asks the loop to stop. The loop notices within its 200 ms receive timeout and closes
     ''' the socket, and Completed then starts a new run that binds the new port. The 220 ms wait
-    ''' outlasts that timeout.
+    ''' outlasts that timeout. A listener that stopped because it could not open its port is
+    ''' started again here.
     ''' </summary>
     Public Sub ReStart(ByVal port As Integer)
         _localport = port
+        If Not udp_bgw.IsBusy Then
+            udp_bgw.RunWorkerAsync()
+            Return
+        End If
         udp_bgw.CancelAsync()
         Threading.Thread.Sleep(220)
     End Sub
 
     Private Sub udp_bgw_Completed(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
-        ' Every finished run starts a new one, so the listener keeps going after each ReStart.
+        ' A run that could not open the port is reported and not repeated, since it would fail
+        ' again at once. Every other finished run starts a new one, so the listener keeps going
+        ' after each ReStart.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Notes cannot be received on UDP port " & _localport & ": " & e.Error.Message, "dNotes Client", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         udp_bgw.RunWorkerAsync()
     End Sub
 

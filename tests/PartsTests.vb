@@ -23,21 +23,40 @@ Public Class PartsTests
     End Sub
 
     <Fact>
-    Public Sub The_listener_moves_to_a_new_port_on_ReStart()
+    Public Sub The_listener_moves_to_a_new_port_on_ReStart_and_reports_a_taken_port_once()
         Dim received As NotesRx = Nothing
-        Dim listener As udp_listener_class = Run(Function() New udp_listener_class(Form1.NotesPort + 1))
-        AddHandler listener.NewNote_Rx, Sub(sender, e) received = e.rxNote
-        Run(Sub() listener.ReStart(Form1.NotesPort + 2))
-        Dim packet As Byte() = New NotesRx With {.Channel = 1, .Text = "moved"}.CreatePacket()
-        Using client As New Net.Sockets.UdpClient()
-            Dim deadline As DateTime = Now.AddSeconds(10)
-            Do While Run(Function() received Is Nothing) And Now < deadline
-                client.Send(packet, packet.Length, "127.0.0.1", Form1.NotesPort + 2)
-                Threading.Thread.Sleep(100)
-            Loop
+        Dim receive = Sub(port As Integer, text As String)
+                          Dim packet As Byte() = New NotesRx With {.Channel = 1, .Text = text}.CreatePacket()
+                          Using client As New Net.Sockets.UdpClient()
+                              Dim deadline As DateTime = Now.AddSeconds(10)
+                              Do While Run(Function() received Is Nothing OrElse received.Text <> text) And Now < deadline
+                                  client.Send(packet, packet.Length, "127.0.0.1", port)
+                                  Threading.Thread.Sleep(100)
+                              Loop
+                          End Using
+                          Assert.Equal(text, received.Text)
+                      End Sub
+        Dim boxes = Function() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Text = "dNotes Client" And f IsNot Main).ToArray()
+        Dim closeTheOneBox = Sub()
+                                 WaitFor(Function() boxes().Any())
+                                 Run(Sub() boxes().Single().Close())
+                                 Threading.Thread.Sleep(1000)
+                                 Assert.Empty(Run(boxes))
+                             End Sub
+        Using taken As New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, Net.Sockets.SocketType.Dgram, Net.Sockets.ProtocolType.Udp) With {.ExclusiveAddressUse = True}
+            taken.Bind(New Net.IPEndPoint(Net.IPAddress.Any, Form1.NotesPort + 1))
+            Dim listener As udp_listener_class = Run(Function() New udp_listener_class(Form1.NotesPort + 1))
+            AddHandler listener.NewNote_Rx, Sub(sender, e) received = e.rxNote
+            closeTheOneBox()
+            Run(Sub() listener.ReStart(Form1.NotesPort + 2))
+            receive(Form1.NotesPort + 2, "started")
+            Run(Sub() listener.ReStart(Form1.NotesPort + 3))
+            receive(Form1.NotesPort + 3, "moved")
+            Assert.Equal(Form1.NotesPort + 3, listener.Port)
+            ' Moving back onto the taken port also leaves the listener stopped.
+            Run(Sub() listener.ReStart(Form1.NotesPort + 1))
+            closeTheOneBox()
         End Using
-        Assert.Equal("moved", received.Text)
-        Assert.Equal(Form1.NotesPort + 2, listener.Port)
     End Sub
 
     <Fact>
