@@ -14,12 +14,15 @@ Public Class dlg_Send_Message
     End Function
     ''' <summary>
     ''' Clearing state_Sending_Message is what withdraws the message. Escape and Close both end
-    ''' here.
+    ''' here; the close box and Alt+F4 skip it, so FormClosed clears it too.
     ''' </summary>
     Private Sub Do_Close()
         Form1.state_Sending_Message = False
         DialogResult = Windows.Forms.DialogResult.OK
         Close()
+    End Sub
+    Private Sub dlg_Send_Message_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Form1.state_Sending_Message = False
     End Sub
     Private Sub Close_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Close.Click
         Do_Close()

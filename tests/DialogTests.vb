@@ -105,6 +105,14 @@ Public Class DialogTests
         Run(Sub() dialog.btn_Close.PerformClick())
         WaitFor(Function() Not dialog.Visible)
         Assert.Equal(withNote, Count(Shot(), Color.White, noteArea))
+
+        ' The title bar's close box closes the window without the Close button.
+        dialog = OpenDialog(Of dlg_Send_Message)(Main.btn_Message)
+        Run(Sub() dialog.btn_Send.PerformClick())
+        Assert.True(Run(Function() Main.state_Sending_Message))
+        Run(Sub() dialog.Close())
+        WaitFor(Function() Not dialog.Visible)
+        Assert.Equal(withNote, Count(Shot(), Color.White, noteArea))
     End Sub
 
     <Fact>
