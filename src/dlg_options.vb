@@ -225,18 +225,18 @@ Public Class dlg_options
     End Sub
 
     Private Sub tb_amber_TextChanged(sender As Object, e As System.EventArgs) Handles tb_amber.TextChanged
-        If IsNumeric(sender.Text) Then
+        If IsNumeric(sender.Text) AndAlso Math.Abs(CDbl(sender.Text)) < Integer.MaxValue Then
             ' IsNumeric also accepts decimals, and assigning to an Integer rounds, so "2.5" gives
-            ' 2 and "3.5" gives 4. Empty or non-numeric text is ignored and the last valid value
-            ' is kept.
+            ' 2 and "3.5" gives 4. Empty, non-numeric or out of range text is ignored and the last
+            ' valid value is kept.
             new_cd_duration_amber = sender.text
             Apply_Button.Enabled = True
         End If
     End Sub
 
     Private Sub tb_red_TextChanged(sender As Object, e As System.EventArgs) Handles tb_red.TextChanged
-        If IsNumeric(sender.Text) Then
-            ' Same rules as tb_amber: empty or non-numeric text keeps the last valid value.
+        If IsNumeric(sender.Text) AndAlso Math.Abs(CDbl(sender.Text)) < Integer.MaxValue Then
+            ' Same rules as tb_amber: empty, non-numeric or out of range text keeps the last valid value.
             new_cd_duration_red = sender.text
             Apply_Button.Enabled = True
         End If
