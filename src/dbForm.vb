@@ -138,12 +138,16 @@ Public Class dbForm
                             Dim f_small As New Font("Microsoft Sans Serif", 20)
                             Dim i As Integer = 0
                             Do While (y_line < Me.Height)
+                                Dim f_previous As Font = f_small
                                 f_small = New Font(f_small.FontFamily, (20 + (i * 20)))
+                                f_previous.Dispose()
                                 g.DrawString("Font size " & Format(f_small.SizeInPoints, "0"), f_small, my_white_brush, CType(New Point(My.Settings.note_border, y_line), PointF))
                                 Dim sizeF_small As SizeF = g.MeasureString("blah", f_small)
                                 y_line = CInt((y_line + (sizeF_small.Height - 10)))
                                 i += 1
                             Loop
+                            f_small.Dispose()
+                            my_white_brush.Dispose()
 
                         Case Else
                             ' Status square of note_border size in the bottom-right corner; a zero
@@ -153,14 +157,15 @@ Public Class dbForm
                             ' A state other than these three keeps the red default.
                             Select Case Form1.CurrentShowStatus
                                 Case NotesRx.State.Disconnected
-                                    mybrush = New SolidBrush(Color.Red)
+                                    mybrush.Color = Color.Red
                                 Case NotesRx.State.Connected_No_Show
-                                    mybrush = New SolidBrush(Color.Orange)
+                                    mybrush.Color = Color.Orange
                                 Case NotesRx.State.Connected_Show
-                                    mybrush = New SolidBrush(Color.Green)
+                                    mybrush.Color = Color.Green
 
                             End Select
                             g.FillRectangle(mybrush, rect.Left, rect.Top, rect.Width, rect.Height)
+                            mybrush.Dispose()
                             ' print count state (amber, green, red)
                             Dim testbrush As New SolidBrush(Color.White)
                             Dim charValue As New SizeF(0, 0)
@@ -185,6 +190,8 @@ Public Class dbForm
                                     Dim myYellowPen As New Pen(myYellowBrush, 1)
                                     Dim rectPosition As New Rectangle(My.Settings.note_border, My.Settings.note_border, CInt(charValue_Current_and_Total.Width), CInt(charValue_Current_and_Total.Height))
                                     g.DrawString(current_and_total_string, myCDisplayFont, myYellowBrush, rectPosition)
+                                    myYellowPen.Dispose()
+                                    myYellowBrush.Dispose()
                                 End If
 
                             End If
@@ -218,14 +225,20 @@ Public Class dbForm
                                     textSize = g.MeasureString(Form1.CurrentText, myNoteFont, NoteRectangle.Width, stringFormat)
                                     Dim newfont_plus_one As Font = New Font(myNoteFont.Name, (myNoteFont.Size + 1), myNoteFont.Style)
                                     Do While (textSize.Height < destinationHeight)
+                                        Dim font_smaller As Font = myNoteFont
                                         myNoteFont = New Font(myNoteFont.Name, (1 + myNoteFont.Size), myNoteFont.Style)
+                                        font_smaller.Dispose()
                                         textSize = g.MeasureString(Form1.CurrentText, myNoteFont, NoteRectangle.Width, stringFormat)
+                                        newfont_plus_one.Dispose()
                                         newfont_plus_one = New Font(myNoteFont.Name, (myNoteFont.Size + 1), myNoteFont.Style)
 
                                     Loop
+                                    newfont_plus_one.Dispose()
                                     ' The loop stops on the first size that no longer fits, so one
                                     ' point is taken back to the last size that did.
+                                    Dim font_larger As Font = myNoteFont
                                     myNoteFont = New Font(myNoteFont.Name, (myNoteFont.Size - 1), myNoteFont.Style)
+                                    font_larger.Dispose()
                                 Else
                                     myNoteFont = My.Settings.note_font
                                 End If
@@ -250,12 +263,18 @@ Public Class dbForm
 
                             ' raise event to let subscribed callers know that the font has been resized
                             RaiseEvent ResizedFont(Me, eArgs)
+                            If myNoteFont IsNot My.Settings.note_font Then myNoteFont.Dispose()
+                            myNoteBrush.Dispose()
+                            mycolorbrush.Dispose()
+                            testbrush.Dispose()
+                            myformat.Dispose()
 
                     End Select
                 End Using
                 ' draw backbuffer onto the screen.
                 e.Graphics.DrawImageUnscaled(backbuffer, 0, 0)
             End Using
+            stringFormat.Dispose()
         End If
     End Sub
 
@@ -274,6 +293,8 @@ Public Class dbForm
 
         regions = graphics.MeasureCharacterRanges(text, font, rect, format)
         rect = regions(0).GetBounds(graphics)
+        regions(0).Dispose()
+        format.Dispose()
 
         ' The right edge plus one pixel is rounded to whole pixels.
         Return CInt((rect.Right + 1.0F))
