@@ -28,11 +28,11 @@ Public Class PartsTests
         Dim receive = Sub(port As Integer, text As String)
                           Dim packet As Byte() = New NotesRx With {.Channel = 1, .Text = text}.CreatePacket()
                           Using client As New Net.Sockets.UdpClient()
-                              Dim deadline As DateTime = Now.AddSeconds(10)
-                              Do While Run(Function() received Is Nothing OrElse received.Text <> text) And Now < deadline
-                                  client.Send(packet, packet.Length, "127.0.0.1", port)
-                                  Threading.Thread.Sleep(100)
-                              Loop
+                              ' Sent on each try, as the listener may not have bound the port yet.
+                              WaitFor(Function()
+                                          client.Send(packet, packet.Length, "127.0.0.1", port)
+                                          Return received IsNot Nothing AndAlso received.Text = text
+                                      End Function)
                           End Using
                           Assert.Equal(text, received.Text)
                       End Sub
