@@ -88,20 +88,19 @@ Public Class CountDown
     ' Return countdown to go as a TimeSpan
     ''
     Public Function TimeRemaining() As TimeSpan
-        Dim ok As Boolean = True
         If (IsRunning) Then
             ' Past the finish time the countdown keeps running: StopAtZero pins the result at
             ' zero, otherwise it returns a negative span that grows each call.
             Dim finish As DateTime = _start + _duration
-            Dim now__1 As DateTime = Now
-            If (now__1 <= finish) Then
-                Return finish - now__1
+            Dim time_now As DateTime = Now
+            If (time_now <= finish) Then
+                Return finish - time_now
             End If
             Select Case True
                 Case _option_stop_at_zero
-                    Return System.TimeSpan.FromSeconds(0)
+                    Return TimeSpan.Zero
                 Case Else
-                    Return (finish - now__1)
+                    Return (finish - time_now)
 
             End Select
         End If
