@@ -91,8 +91,7 @@ Public Class udp_listener_class
     End Sub
 
     Private Sub packet_received(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs)
-        Dim e2 As New NotesEventArgs(e.UserState)
-        RaiseEvent NewNote_Rx(Me, e2)
+        RaiseEvent NewNote_Rx(Me, New NotesEventArgs(e.UserState))
     End Sub
 
     Public Delegate Sub DelegateEventHandler(ByVal sender As Object, ByVal e As NotesEventArgs)
@@ -101,7 +100,7 @@ End Class
 Public Class NotesEventArgs
     Inherits EventArgs
     'ShowState, Position, Count, Channel, Name, Text
-    Public rxNote As New NotesRx
+    Public rxNote As NotesRx
 
     Public Sub New(ByVal value As NotesRx)
         rxNote = value
