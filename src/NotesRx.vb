@@ -188,7 +188,7 @@ Public Class NotesRx
         ' Checks run in order: at least 30 bytes, then the "dNotes" prefix, then the lengths. On
         ' any failure only LastResult changes and the fields keep their earlier values. Trailing
         ' extra bytes are accepted.
-        If rxPacket.Length >= 30 Then
+        If rxPacket.Length >= headerBytes.Length Then
             If Encoding.UTF8.GetString(rxPacket, 0, appnameBytes.Length) = Encoding.UTF8.GetString(appnameBytes) Then
                 ' CInt keeps the length sum from overflowing Short. A name of 3 bytes and a text
                 ' of 4 bytes needs at least 37 bytes.
@@ -197,8 +197,8 @@ Public Class NotesRx
                 'Check packet Header name length & text length match up
                 If NameLength >= 0 AndAlso TextLength >= 0 AndAlso rxPacket.Length >= (CInt(NameLength) + CInt(TextLength)) + headerBytes.Length Then
                     'Parse packet 
-                    Dim rxName As String = System.Text.Encoding.UTF8.GetString(rxPacket, 30, NameLength)
-                    Dim rxText As String = System.Text.Encoding.UTF8.GetString(rxPacket, 30 + CInt(NameLength), TextLength)
+                    Dim rxName As String = System.Text.Encoding.UTF8.GetString(rxPacket, headerBytes.Length, NameLength)
+                    Dim rxText As String = System.Text.Encoding.UTF8.GetString(rxPacket, headerBytes.Length + NameLength, TextLength)
                     ' Any Int16 is stored here, including values that are not members of State.
                     Me._ShowState = BitConverter.ToInt16(rxPacket, 10)
                     Me._Position = BitConverter.ToInt16(rxPacket, 12)
