@@ -100,15 +100,15 @@ Public Class dbForm
 
                             ' write a caption at the top left
                             Dim font_example As New Font("Microsoft Sans Serif", 30)
-                            g.DrawString("dNotes Client © 2014 Jordan Avery", font_example, yellowBrush, CType(New Point(My.Settings.note_border, My.Settings.note_border), PointF))
+                            g.DrawString("dNotes Client © 2014 Jordan Avery", font_example, yellowBrush, New PointF(My.Settings.note_border, My.Settings.note_border))
 
                             ' print center square
                             Dim mySquareSide As Integer = 100
                             ' A 100px square centred on the form: at 1920x1080 it starts at
                             ' 910,490.
-                            Dim mySquareMid As Integer = CInt(((Me.Width / 2) - mySquareSide / 2))
+                            Dim mySquareStartX As Integer = CInt(((Me.Width / 2) - mySquareSide / 2))
                             Dim mySquareStartY As Integer = CInt(((Me.Height / 2) - mySquareSide / 2))
-                            g.FillRectangle(brush, mySquareMid, mySquareStartY, mySquareSide, mySquareSide)
+                            g.FillRectangle(brush, mySquareStartX, mySquareStartY, mySquareSide, mySquareSide)
 
                             ' draw internal circle
                             Dim circle_left As Integer = CInt(((Me.Width / 2) - Me.Height / 4))
@@ -141,7 +141,7 @@ Public Class dbForm
                                 Dim f_previous As Font = f_small
                                 f_small = New Font(f_small.FontFamily, (20 + (i * 20)))
                                 f_previous.Dispose()
-                                g.DrawString("Font size " & Format(f_small.SizeInPoints, "0"), f_small, my_white_brush, CType(New Point(My.Settings.note_border, y_line), PointF))
+                                g.DrawString("Font size " & Format(f_small.SizeInPoints, "0"), f_small, my_white_brush, New PointF(My.Settings.note_border, y_line))
                                 Dim sizeF_small As SizeF = g.MeasureString("blah", f_small)
                                 y_line = CInt((y_line + (sizeF_small.Height - 10)))
                                 i += 1
@@ -167,8 +167,7 @@ Public Class dbForm
                             g.FillRectangle(mybrush, rect.Left, rect.Top, rect.Width, rect.Height)
                             mybrush.Dispose()
                             ' print count state (amber, green, red)
-                            Dim testbrush As New SolidBrush(Color.White)
-                            Dim charValue As New SizeF(0, 0)
+                            Dim cd_line_size As New SizeF(0, 0)
                             Dim mycolorbrush As New SolidBrush(Form1.CD.Color)
 
                             Dim myformat As New StringFormat()
@@ -180,17 +179,15 @@ Public Class dbForm
 
                             If (My.Settings.option_cd_enabled) Then
                                 ' position time remaining
-                                charValue = g.MeasureString("blah", myCDisplayFont)
-                                Dim rectPositionTimeRemain As New Rectangle(My.Settings.note_border, My.Settings.note_border, Me.Width - 1 - My.Settings.note_border * 2, CInt(charValue.Height))
+                                cd_line_size = g.MeasureString("blah", myCDisplayFont)
+                                Dim rectPositionTimeRemain As New Rectangle(My.Settings.note_border, My.Settings.note_border, Me.Width - 1 - My.Settings.note_border * 2, CInt(cd_line_size.Height))
                                 g.DrawString(Form1.CD.TimeRemaining(CountDown.Format.HoursMinutesLeadingZeroSeconds), myCDisplayFont, mycolorbrush, rectPositionTimeRemain, myformat)
                                 If (Form1.CurrentShowStatus = NotesRx.State.Connected_Show) Then
                                     Dim current_and_total_string As String = Form1.CurrentPosition & " / " & Form1.CurrentCount
-                                    Dim charValue_Current_and_Total As SizeF = g.MeasureString(current_and_total_string, myCDisplayFont)
+                                    Dim size_Current_and_Total As SizeF = g.MeasureString(current_and_total_string, myCDisplayFont)
                                     Dim myYellowBrush As New SolidBrush(Color.Yellow)
-                                    Dim myYellowPen As New Pen(myYellowBrush, 1)
-                                    Dim rectPosition As New Rectangle(My.Settings.note_border, My.Settings.note_border, CInt(charValue_Current_and_Total.Width), CInt(charValue_Current_and_Total.Height))
+                                    Dim rectPosition As New Rectangle(My.Settings.note_border, My.Settings.note_border, CInt(size_Current_and_Total.Width), CInt(size_Current_and_Total.Height))
                                     g.DrawString(current_and_total_string, myCDisplayFont, myYellowBrush, rectPosition)
-                                    myYellowPen.Dispose()
                                     myYellowBrush.Dispose()
                                 End If
 
@@ -200,7 +197,7 @@ Public Class dbForm
                             Dim myNoteFont As Font = My.Settings.note_font
                             Dim fudge_factor_for_edging As Single = 1.0F
                             ' ------------------ text --------------------
-                            Dim NoteRectangle As New Rectangle(My.Settings.note_border, CInt(My.Settings.note_border + charValue.Height), Me.Width - 1 - My.Settings.note_border * 2, CInt(((Me.Height - 1 - My.Settings.note_border * 2) - charValue.Height)))
+                            Dim NoteRectangle As New Rectangle(My.Settings.note_border, CInt(My.Settings.note_border + cd_line_size.Height), Me.Width - 1 - My.Settings.note_border * 2, CInt(((Me.Height - 1 - My.Settings.note_border * 2) - cd_line_size.Height)))
                             If (Form1.state_Sending_Message) Then
                                 ' Messages are drawn at the configured size without fitting, so
                                 ' the event below reports Enabled as False.
@@ -266,7 +263,6 @@ Public Class dbForm
                             If myNoteFont IsNot My.Settings.note_font Then myNoteFont.Dispose()
                             myNoteBrush.Dispose()
                             mycolorbrush.Dispose()
-                            testbrush.Dispose()
                             myformat.Dispose()
 
                     End Select
@@ -287,7 +283,7 @@ Public Class dbForm
         Dim rect As New RectangleF(0, 0, 1000, 1000)
         Dim ranges As CharacterRange() = {New CharacterRange(0, text.Length)}
 
-        Dim regions As Region() = New [Region](0) {}
+        Dim regions As Region()
 
         format.SetMeasurableCharacterRanges(ranges)
 
