@@ -33,7 +33,7 @@ Public Class dlgNetwork
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
-    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Close.Click
+    Private Sub Close_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Close.Click
 		Me.DialogResult = Windows.Forms.DialogResult.OK
 		Me.Close()
 	End Sub

@@ -139,7 +139,7 @@ Public Class dlg_options
         Apply()
     End Sub
 
-    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub dlg_options_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Escape closes here only when no changes are pending.
         If e.KeyCode = Keys.Escape And Not Apply_Button.Enabled Then
             Me.Close()
